@@ -168,6 +168,7 @@ Partial Class SchoolSong
         Me.Controls.Add(Me.picSubR)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.Name = "SchoolSong"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
