@@ -265,6 +265,9 @@ Public Class SchoolSong
 
         chkModel.Enabled = True
         btnStart.Enabled = True
+        ' The "Record Saved !" box leaves no control with the focus, so later Down and Escape
+        ' presses would reach nothing.
+        btnStart.Focus()
 
     End Sub
 

@@ -84,6 +84,7 @@ Public Class SchoolSongTests
             Assert.Same(img(0), form.picLeader.Image)
             Assert.True(form.btnStart.Enabled)
             Assert.True(form.chkModel.Enabled)
+            Assert.True(form.btnStart.Focused)
         Finally
             answer.Dispose()
             form.Close()
