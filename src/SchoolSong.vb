@@ -104,7 +104,7 @@ Public Class SchoolSong
         lblShout.Location = New Point(0, 10)
         ' Set before URL so that loading the file does not start playback.
         wmpCheer.settings.autoStart = False
-        wmpCheer.URL = "SchoolSong.mid"
+        wmpCheer.URL = filename
     End Sub
 
     Private Sub SchoolSong_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -139,6 +139,7 @@ Public Class SchoolSong
         chkModel.Enabled = False
         btnStart.Enabled = False
         tmrMove.Interval = DEFAULT_INTERVAL
+        tmrSub.Interval = 1000
         tmrMove.Enabled = True
         tmrSub.Enabled = True
         wmpCheer.Ctlcontrols.play()
@@ -173,6 +174,8 @@ Public Class SchoolSong
     Private Sub tmrMove_Tick(sender As System.Object, e As System.EventArgs) Handles tmrMove.Tick
 
         Static N As Integer = 0
+        ' Each run starts at PtrL = 2, and the last one may have stopped before the reset below.
+        If PtrL = 2 Then N = 0
         ' Bar width is (PtrL - N) * 10 px. After a line change, N = PtrL and PtrL += 2, so the
         ' next bar starts at 20 px and grows 10 px per tick.
         Gb.FillRectangle(Brushes.Red, New Rectangle(0, 0, (PtrL - N) * 10, DEFAULT_INTERVAL))
@@ -306,6 +309,8 @@ Public Class SchoolSong
             Do While (dtStart.AddMilliseconds(Tim(I)) > Date.Now)
                 Application.DoEvents()
             Loop
+            ' Escape calls Finish, which enables btnStart again, so the performance ends here.
+            If btnStart.Enabled Then Exit Sub
             picLeader.Image = Img(Odr(Cnt))
             Application.DoEvents()
             Cnt += 1
@@ -314,7 +319,7 @@ Public Class SchoolSong
         Do While (dtStart.AddMilliseconds(1000) > Date.Now)
             Application.DoEvents()
         Loop
-        Finish()
+        If btnStart.Enabled = False Then Finish()
     End Sub
 
     Private Sub RollUp(ByVal N As Integer)
@@ -331,7 +336,8 @@ Public Class SchoolSong
             Application.DoEvents()
             Thread.Sleep(WORDS_WIDTH)
         Next
-        tmrMove.Enabled = True
+        ' Escape during the scroll calls Finish, which enabled btnStart and stopped the timer.
+        If btnStart.Enabled = False Then tmrMove.Enabled = True
 
     End Sub
 End Class

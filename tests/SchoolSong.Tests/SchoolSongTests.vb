@@ -20,7 +20,7 @@ Public Class SchoolSongTests
             Assert.Same(subImg(0), form.picSubR.Image)
             Assert.Equal(Color.White.ToArgb(), CType(form.picWords.BackgroundImage, Bitmap).GetPixel(5, 50).ToArgb())
             Assert.Equal(Global.SchoolSong.My.Resources.SchoolSong, File.ReadAllBytes(song))
-            Assert.Equal("SchoolSong.mid", form.wmpCheer.URL)
+            Assert.Equal(song, form.wmpCheer.URL.Replace("\"c, Path.DirectorySeparatorChar))
             Assert.DoesNotContain("play", output.ToString())
         Finally
             Console.SetOut(console0)
@@ -148,7 +148,7 @@ Public Class SchoolSongTests
             Dim img = Field(Of Bitmap())(form, "Img")
             Dim subImg = Field(Of Bitmap())(form, "SubImg")
             form.btnStart.PerformClick()
-            Pump(1200)
+            Pump(5000)
             Press(form, Keys.Down)
             Assert.NotSame(img(0), form.picLeader.Image)
             Assert.NotSame(subImg(0), form.picSubL.Image)
@@ -162,6 +162,29 @@ Public Class SchoolSongTests
             Assert.Same(subImg(0), form.picSubR.Image)
             Assert.True(form.btnStart.Enabled)
             Assert.True(form.chkModel.Enabled)
+
+            ' The first run passed a line change; the next one still sweeps its first line.
+            form.btnStart.PerformClick()
+            Pump(1000)
+            Assert.Equal(Color.Red.ToArgb(), CType(form.picWords.BackgroundImage, Bitmap).GetPixel(5, 50).ToArgb())
+            Press(form, Keys.Escape)
+
+            ' Escape ends a model performance: no pose follows and Finish runs once.
+            Dim escape As New Timer With {.Interval = 4000}
+            AddHandler escape.Tick,
+                Sub()
+                    escape.Stop()
+                    Press(form, Keys.Escape)
+                End Sub
+            form.chkModel.Checked = True
+            output.GetStringBuilder().Clear()
+            escape.Start()
+            Dim clock = Stopwatch.StartNew()
+            form.btnStart.PerformClick()
+            escape.Dispose()
+            Assert.InRange(clock.ElapsedMilliseconds, 4000, 8000)
+            Assert.Same(img(0), form.picLeader.Image)
+            Assert.Equal(1, Regex.Matches(output.ToString(), "stop").Count)
         Finally
             Console.SetOut(console0)
             form.Close()
