@@ -17,7 +17,7 @@ Public Class SchoolSong
     ''' <summary>
     ''' Used as the delay in ms between scroll frames in RollUp.
     ''' </summary>
-    Const WORDS_WIDTH As Integer = 50
+    Const ROLL_DELAY As Integer = 50
 
     ''' <summary>
     ''' Holds school00 to school21, so every Odr value must lie in 0 to 21.
@@ -322,19 +322,19 @@ Public Class SchoolSong
         If btnStart.Enabled = False Then Finish()
     End Sub
 
-    Private Sub RollUp(ByVal N As Integer)
+    Private Sub RollUp(ByVal Y As Integer)
 
         ' Stops ticks from re-entering through DoEvents while the scroll runs.
         tmrMove.Enabled = False
         Gb.Clear(Color.White)
         For i As Integer = 1 To 10
             Gf.Clear(Color.Transparent)
-            ' Source y runs from N + 10 to N + 100 in ten frames. For example, RollUp(100) ends
+            ' Source y runs from Y + 10 to Y + 100 in ten frames. For example, RollUp(100) ends
             ' showing y = 200, the next 100 px line, after about 500 ms.
-            Gf.DrawImage(Bm, 0, 0, New Rectangle(0, i * 10 + N, 700, DEFAULT_INTERVAL), GraphicsUnit.Pixel)
+            Gf.DrawImage(Bm, 0, 0, New Rectangle(0, i * 10 + Y, 700, DEFAULT_INTERVAL), GraphicsUnit.Pixel)
             picWords.Refresh()
             Application.DoEvents()
-            Thread.Sleep(WORDS_WIDTH)
+            Thread.Sleep(ROLL_DELAY)
         Next
         ' Escape during the scroll calls Finish, which enabled btnStart and stopped the timer.
         If btnStart.Enabled = False Then tmrMove.Enabled = True
