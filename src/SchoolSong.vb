@@ -185,7 +185,7 @@ Public Class SchoolSong
         ' Thresholds are tick counts where each lyric line ends. Values 1 and 2 past a threshold
         ' are skipped by PtrL += 2, so the next threshold must be further away.
         Select Case PtrL
-            Case 1 + 17 * 2
+            Case 35
                 RollUp(0)
                 N = PtrL
                 PtrL += 2
