@@ -87,11 +87,9 @@ Public Class SchoolSong
         If filename.EndsWith("\") = False Then filename += "\"
         filename += "SchoolSong.mid"
         If File.Exists(filename) = False Then
-            Dim tmpByte As Byte()
-            tmpByte = My.Resources.SchoolSong
             Using fs As Stream = File.Open(filename, FileMode.Create) ' 書き込み
                 Using bw As BinaryWriter = New BinaryWriter(fs)
-                    bw.Write(tmpByte)
+                    bw.Write(My.Resources.SchoolSong)
                     bw.Close()
                 End Using
                 fs.Close()
@@ -243,7 +241,6 @@ Public Class SchoolSong
                 tmrSub.Interval = 1000
                 N = 0
         End Select
-        Return
 
     End Sub
 
@@ -279,8 +276,7 @@ Public Class SchoolSong
         If filename.EndsWith("\") = False Then filename += "\"
         filename += "TorririxSong.txt"
         Using SWriter As StreamWriter = New StreamWriter(filename, False)
-            Dim TXT As String = ""
-            TXT = Rec(0).ToString()
+            Dim TXT As String = Rec(0).ToString()
             For i As Integer = 1 To Rec.Length - 1
                 Select Case i
                     Case 7, 12, 20, 28, 36, 43, 55, 62, 73, 77
